@@ -130,7 +130,7 @@ Partial Public Class Form1
                 ' file exists but cannot
                 ' be read or formatted
                 ' properly.  Set defaults
-                If ex.Message = "The root element is missing." Then
+                If ex.Message = "Root element is missing." Then
                     ' set the defaults
                     Me.chkResize.Checked = True
                     ' Index 5 is the 900-pixel option, given the order the items are added above.
@@ -265,11 +265,11 @@ Partial Public Class Form1
         Dim sOutPath As String
 
         ' strip out the file name
-        sParts = Split(sThisPathAndFile, "\", , vbTextCompare)
+        sParts = Split(sThisPathAndFile, IO.Path.DirectorySeparatorChar, , vbTextCompare)
         Dim iLoop As Short
 
         While iLoop <= UBound(sParts) - 1
-            sPath = sPath & sParts(iLoop) & "\"
+            sPath = sPath & sParts(iLoop) & IO.Path.DirectorySeparatorChar
             iLoop = iLoop + 1
         End While
 
@@ -282,7 +282,7 @@ Partial Public Class Form1
         End If
 
         ' set output path
-        sOutPath = sPath & "processed\"
+        sOutPath = sPath & "processed" & IO.Path.DirectorySeparatorChar
 
         If IO.Directory.Exists(sOutPath) = False Then
             Try
@@ -321,7 +321,7 @@ Partial Public Class Form1
             Dim sNewFolder As String
             ' The output folder is always a "processed" subfolder of the chosen folder, so source
             ' pictures are never written to.
-            sNewFolder = sProcessDir & "\processed\"
+            sNewFolder = sProcessDir & IO.Path.DirectorySeparatorChar & "processed" & IO.Path.DirectorySeparatorChar
             If IO.Directory.Exists(sNewFolder) = False Then
                 Try
                     IO.Directory.CreateDirectory(sNewFolder)
@@ -396,7 +396,7 @@ Partial Public Class Form1
         Dim sNewImageName As String
         Dim sWatermark As String
 
-        sImageParts = Split(strImage, "\", , vbTextCompare)
+        sImageParts = Split(strImage, IO.Path.DirectorySeparatorChar, , vbTextCompare)
         sNewImageName = sImageParts(UBound(sImageParts))
 
         ' set watermark text string to the home form field value
@@ -854,10 +854,10 @@ Partial Public Class Form1
 
             ' A folder that already ends in "\", such as a drive root, would otherwise get a
             ' doubled separator.
-            If Mid(Me.lblDirToProcess.Text, Len(Me.lblDirToProcess.Text), 1) = "\" Then
+            If Mid(Me.lblDirToProcess.Text, Len(Me.lblDirToProcess.Text), 1) = IO.Path.DirectorySeparatorChar Then
                 Me.lblOutputDir.Text = Me.lblDirToProcess.Text & "processed"
             Else
-                Me.lblOutputDir.Text = Me.lblDirToProcess.Text & "\processed"
+                Me.lblOutputDir.Text = Me.lblDirToProcess.Text & IO.Path.DirectorySeparatorChar & "processed"
             End If
 
             ' enable the process button now
