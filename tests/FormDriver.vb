@@ -22,8 +22,6 @@ Public MustInherit Class FormDriver
         WorkDir = Path.Combine(Path.GetTempPath(), "quaritra-" & Guid.NewGuid().ToString("N"))
         Directory.CreateDirectory(WorkDir)
         Environment.CurrentDirectory = WorkDir
-        formDetails.alFilesNotProcessed.Clear()
-        formDetails2.alFilesProcessed.Clear()
         mTimer.Start()
     End Sub
 

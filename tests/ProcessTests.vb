@@ -46,9 +46,9 @@ Public Class ProcessTests
         Assert.Equal({"a.jpg", "b.JPG"}, Directory.GetFiles(Processed).Select(Function(f) Path.GetFileName(f)).OrderBy(Function(f) f, StringComparer.Ordinal))
         Assert.Equal(New Size(900, 675), SizeOf(Path.Combine(Processed, "a.jpg")))
         Assert.Equal(New Size(300, 500), SizeOf(Path.Combine(Processed, "b.JPG")))
-        Assert.Equal(ImageFormat.Jpeg.Guid, Image.FromFile(Path.Combine(Processed, "a.jpg")).RawFormat.Guid)
         ' A plain resize of the grey picture stays grey; the watermark darkens the text's pixels.
         Using output As New Bitmap(Path.Combine(Processed, "a.jpg"))
+            Assert.Equal(ImageFormat.Jpeg.Guid, output.RawFormat.Guid)
             Dim marked As Integer = 0
             For x As Integer = 0 To output.Width - 1
                 For y As Integer = 0 To output.Height - 1
