@@ -73,7 +73,7 @@ Public MustInherit Class FormDriver
         mTimer.Start()
     End Sub
 
-    Private Shared Sub ClickButton(ByVal f As Form, ByVal text As String)
+    Protected Shared Sub ClickButton(ByVal f As Form, ByVal text As String)
         f.Controls.OfType(Of Button)().First(Function(b) b.Text = text).PerformClick()
     End Sub
 
