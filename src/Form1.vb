@@ -852,8 +852,8 @@ Partial Public Class Form1
 
         If Me.lblDirToProcess.Text > "" Then
 
-            ' A folder that already ends in "\", such as a drive root, would otherwise get a
-            ' doubled separator.
+            ' A folder that already ends in a separator, such as a drive root, would otherwise get
+            ' a doubled one.
             If Mid(Me.lblDirToProcess.Text, Len(Me.lblDirToProcess.Text), 1) = IO.Path.DirectorySeparatorChar Then
                 Me.lblOutputDir.Text = Me.lblDirToProcess.Text & "processed"
             Else

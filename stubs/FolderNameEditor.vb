@@ -11,9 +11,9 @@ Public Class FolderNameEditor
 
     Protected Class FolderBrowser
 
-        Private mDirectoryPath As String = String.Empty
+        Private mDirectoryPath As String
 
-        Public Property Description As String = String.Empty
+        Public Property Description As String
         Public Property StartLocation As FolderBrowserFolder
 
         Public ReadOnly Property DirectoryPath() As String
