@@ -276,9 +276,9 @@ Partial Public Class Form1
         ' sPath is the original path minus the extrapolated filename
 
 
-        ' take out any \\ for sPath if necessary
-        If Mid(sPath, Len(sPath) - 2, 2) = "\\" Then
-            sPath = Mid(sPath, Len(sPath) - 1)
+        ' take out a doubled separator at the end of sPath if necessary
+        If Strings.Right(sPath, 2) = IO.Path.DirectorySeparatorChar & IO.Path.DirectorySeparatorChar Then
+            sPath = Mid(sPath, 1, Len(sPath) - 1)
         End If
 
         ' set output path
@@ -299,7 +299,11 @@ Partial Public Class Form1
 
         ProcessImage(sThisPathAndFile, sOutPath, True)
 
-        MsgBox("File Processed")
+        If iJPGsNotProcessed > 0 Then
+            MsgBox("File Not Processed", MsgBoxStyle.Critical)
+        Else
+            MsgBox("File Processed")
+        End If
         ' Closing here ends the program's run in single-file mode.
         Me.Close()
 
@@ -407,11 +411,11 @@ Partial Public Class Form1
         Dim encoderPath As Encoder
         Dim eparams As EncoderParameters
         Dim myImageCodecInfo As ImageCodecInfo
+        Dim myOriginalImage As Image
 
         Try
 
             ' create the original image from the passed image
-            Dim myOriginalImage As Image
             myOriginalImage = Image.FromFile(strImage)
 
             ' set font colors, based on options selected
@@ -453,6 +457,7 @@ Partial Public Class Form1
 
                     formDetails.alFilesNotProcessed.Add(sNewImageName & " is too small")
                     iJPGsNotProcessed += 1
+                    myOriginalImage.Dispose()
                     Exit Sub
 
                 ' Each band's iWStartY value is later used as a horizontal shift, not a vertical
@@ -529,6 +534,8 @@ Partial Public Class Form1
                 Case iMaxDimension > 1300 And iMaxDimension <= 1500
                     iWFontSize = 28
                     iWStartY = 165
+                    iWOffsetX = 2
+                    iWOffsetY = 2
 
                 Case iMaxDimension > 1500 And iMaxDimension <= 1700
                     iWFontSize = 32
@@ -637,13 +644,19 @@ Partial Public Class Form1
             End Select
 
             ' create the "main" watermark image using param one
-            myGraphics.DrawString(sWatermark, myFont, New SolidBrush(WMColor1), iWStartX, iWStartY)
+            Using myBrush As New SolidBrush(WMColor1)
+                myGraphics.DrawString(sWatermark, myFont, myBrush, iWStartX, iWStartY)
+            End Using
 
             ' create the 1st offset image using param two
-            myGraphics.DrawString(sWatermark, myFont, New SolidBrush(WMColor2), iWStartX + iWOffsetX, iWStartY + iWOffsetY)
+            Using myBrush As New SolidBrush(WMColor2)
+                myGraphics.DrawString(sWatermark, myFont, myBrush, iWStartX + iWOffsetX, iWStartY + iWOffsetY)
+            End Using
 
             ' create the 2nd offset image using param three
-            myGraphics.DrawString(sWatermark, myFont, New SolidBrush(WMColor3), iWStartX + iWOffsetX + iWOffsetX, iWStartY + iWOffsetY + iWOffsetY)
+            Using myBrush As New SolidBrush(WMColor3)
+                myGraphics.DrawString(sWatermark, myFont, myBrush, iWStartX + iWOffsetX + iWOffsetX, iWStartY + iWOffsetY + iWOffsetY)
+            End Using
 
             ' This only sets the DPI stored in the saved JPEG. The text is already drawn at this
             ' point.
@@ -755,6 +768,7 @@ Partial Public Class Form1
         Catch ex As Exception
             ' A failure here is counted but gets no entry in the details list.
             iJPGsNotProcessed += 1
+            If myOriginalImage IsNot Nothing Then myOriginalImage.Dispose()
         End Try
 
     End Sub
@@ -888,7 +902,7 @@ Partial Public Class Form1
         Dim frmDetails As New formDetails
 
         frmDetails.MaximizeBox = False
-        frmDetails.Opacity = 60
+        frmDetails.Opacity = 0.6
         frmDetails.SizeGripStyle = System.Windows.Forms.SizeGripStyle.Hide
         frmDetails.WindowState = System.Windows.Forms.FormWindowState.Normal
 
@@ -942,7 +956,7 @@ Partial Public Class Form1
         Dim frmDetails2 As New formDetails2
 
         frmDetails2.MaximizeBox = False
-        frmDetails2.Opacity = 60
+        frmDetails2.Opacity = 0.6
         frmDetails2.SizeGripStyle = System.Windows.Forms.SizeGripStyle.Hide
         frmDetails2.WindowState = System.Windows.Forms.FormWindowState.Normal
 

@@ -468,6 +468,7 @@ Public Class clsDialog
 
         ' Set up the filter and index.
         dlgOpen.InitialDirectory = m_strInitialOpenDirectory
+        dlgOpen.Title = m_strFileOpenTitle
         dlgOpen.Filter = m_strFileOpenFilter
         dlgOpen.FilterIndex = m_intFileOpenFilterIndex
         ' Lets the user browse elsewhere without changing the process's current directory.
@@ -539,6 +540,7 @@ Public Class clsDialog
 
         ' Set up the filter and index.
         dlgOpen.InitialDirectory = m_strInitialOpenDirectory
+        dlgOpen.Title = m_strFileOpenTitle
         dlgOpen.Filter = m_strFileOpenFilter
         dlgOpen.FilterIndex = m_intFileOpenFilterIndex
         dlgOpen.RestoreDirectory = m_blnRestoreDirectory
@@ -609,6 +611,7 @@ Public Class clsDialog
 
         ' Set up the filter and index.
         dlgSave.InitialDirectory = m_strInitialSaveDirectory
+        dlgSave.Title = m_strFileSaveTitle
         dlgSave.Filter = m_strFileSaveFilter
         dlgSave.FilterIndex = m_intFileSaveFilterIndex
         ' Save uses its own folder and filter index fields, separate from Open, so the two
@@ -648,9 +651,11 @@ Public Class clsDialog
 
             ' If set to save the filter index, save it.
             If Me.blnAutoSaveFileFilterIndex Then
-                ' strLastSavedFile is not set anywhere in this method.
                 m_intFileSaveFilterIndex = dlgSave.FilterIndex
             End If
+
+            ' Save the last saved file name.
+            m_strLastSavedFile = strChosenFileName
         End If
 
         ' "" means no file was chosen; the stored Save folder and index then keep their

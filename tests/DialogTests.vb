@@ -88,6 +88,7 @@ Public Class DialogTests
 
         Assert.Equal(Path.Combine(Files, "marked.txt"), dialogs.fstrGetSaveFileName())
         Assert.Equal(Files, dialogs.strInitialSaveDirectory)
+        Assert.Equal(Path.Combine(Files, "marked.txt"), dialogs.strLastSavedFile)
         Assert.True(AllAnswered)
     End Sub
 

@@ -150,5 +150,17 @@ Public Class ProcessTests
         Assert.Equal({"File Processed"}, Messages)
         Assert.DoesNotContain(Application.OpenForms.Cast(Of Form)(), Function(f) f.Visible)
         Assert.Equal(New Size(675, 900), SizeOf(Path.Combine(Processed, "my photo.jpg")))
+
+        ' A bare name is found in the working folder, and a doubled separator before the name counts
+        ' as one.
+        MakePicture(Path.Combine(WorkDir, "b.jpg"), 1600, 1200)
+        Answer("OK")
+        Answer("OK")
+        RunProgram("b.jpg")
+        RunProgram(Pics & Path.DirectorySeparatorChar & Path.DirectorySeparatorChar & "a.jpg")
+
+        Assert.Equal({"File Processed", "File Processed", "File Processed"}, Messages)
+        Assert.Equal(New Size(900, 675), SizeOf(Path.Combine(WorkDir, "processed", "b.jpg")))
+        Assert.Equal(New Size(900, 675), SizeOf(Path.Combine(Processed, "a.jpg")))
     End Sub
 End Class
