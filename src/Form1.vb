@@ -898,7 +898,7 @@ Partial Public Class Form1
         End If
     End Sub
 
-    Private Sub LinkLabel1_LinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles lbNotProcessed.LinkClicked
+    Private Sub lbNotProcessed_LinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles lbNotProcessed.LinkClicked
         Dim frmDetails As New formDetails
 
         frmDetails.MaximizeBox = False

@@ -15,7 +15,7 @@ Public Class formDetails2
 
     End Sub
 
-    Private Sub formDetails_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub formDetails2_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' Escape closes the dialog the same way Done does.
         Me.CancelButton = btnDone
         'THIS is analogous to the FOR EACH control IN Controls... syntax
