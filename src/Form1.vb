@@ -311,10 +311,7 @@ Partial Public Class Form1
 
     Private Sub processWrapper(Optional ByVal bResize As Boolean = False)
 
-        ' set starting value sProcessDir to empty
-        Dim sProcessDir As String = ""
-
-        sProcessDir = lblDirToProcess.Text
+        Dim sProcessDir As String = lblDirToProcess.Text
 
         ' This is true for any non-empty text.
         If sProcessDir > "" Then
@@ -398,13 +395,9 @@ Partial Public Class Form1
 
         Dim sImageParts() As String
         Dim sNewImageName As String
-        Dim sWatermark As String
 
         sImageParts = Split(strImage, IO.Path.DirectorySeparatorChar, , vbTextCompare)
         sNewImageName = sImageParts(UBound(sImageParts))
-
-        ' set watermark text string to the home form field value
-        sWatermark = sWatermarkText
 
         Dim oImageCodecInfo As ImageCodecInfo()
         Dim oImageCodec As ImageCodecInfo
@@ -645,17 +638,17 @@ Partial Public Class Form1
 
             ' create the "main" watermark image using param one
             Using myBrush As New SolidBrush(WMColor1)
-                myGraphics.DrawString(sWatermark, myFont, myBrush, iWStartX, iWStartY)
+                myGraphics.DrawString(sWatermarkText, myFont, myBrush, iWStartX, iWStartY)
             End Using
 
             ' create the 1st offset image using param two
             Using myBrush As New SolidBrush(WMColor2)
-                myGraphics.DrawString(sWatermark, myFont, myBrush, iWStartX + iWOffsetX, iWStartY + iWOffsetY)
+                myGraphics.DrawString(sWatermarkText, myFont, myBrush, iWStartX + iWOffsetX, iWStartY + iWOffsetY)
             End Using
 
             ' create the 2nd offset image using param three
             Using myBrush As New SolidBrush(WMColor3)
-                myGraphics.DrawString(sWatermark, myFont, myBrush, iWStartX + iWOffsetX + iWOffsetX, iWStartY + iWOffsetY + iWOffsetY)
+                myGraphics.DrawString(sWatermarkText, myFont, myBrush, iWStartX + iWOffsetX + iWOffsetX, iWStartY + iWOffsetY + iWOffsetY)
             End Using
 
             ' This only sets the DPI stored in the saved JPEG. The text is already drawn at this
@@ -846,8 +839,6 @@ Partial Public Class Form1
 
     Private Sub btnSelectDirectory_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSelectDirectory.Click
 
-        Dim sDir As String
-
         ' set label values if a directory picker is selected
         Me.lblJPGsFound.Text = "Found 0 JPGs to Process"
         Me.ProgressBar1.Value = 0
@@ -856,9 +847,6 @@ Partial Public Class Form1
         Me.lblMessage.Text = ""
 
         Dim myDialog As New clsDialog
-        ' set the value to blank in order to open the browse dialog
-        ' so that you can select a root path from which to search
-        sDir = ""
 
         myDialog.strRootFolder = "AllUsersDocuments"
 
