@@ -401,7 +401,7 @@ Partial Public Class Form1
 
         Dim oImageCodecInfo As ImageCodecInfo()
         Dim oImageCodec As ImageCodecInfo
-        Dim encoderPath As Encoder
+        Dim myEncoder As Encoder
         Dim eparams As EncoderParameters
         Dim myImageCodecInfo As ImageCodecInfo
         Dim myOriginalImage As Image
@@ -670,7 +670,7 @@ Partial Public Class Form1
 
             ' Create an Encoder object based on the GUID
             ' for the Quality parameter category.
-            encoderPath = System.Drawing.Imaging.Encoder.Quality
+            myEncoder = System.Drawing.Imaging.Encoder.Quality
 
             ' Create an EncoderParameters object.
             ' An EncoderParameters object has an array of EncoderParameter
@@ -679,7 +679,7 @@ Partial Public Class Form1
             eparams = New EncoderParameters(1)
 
             ' Save image with 80% quality
-            eparams.Param(0) = New EncoderParameter(encoderPath, 80L)
+            eparams.Param(0) = New EncoderParameter(myEncoder, 80L)
 
             ' Save replaces any file already in the processed folder, without checking first.
             If Me.rbOverwriteAll.Checked = True Then
