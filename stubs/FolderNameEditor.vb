@@ -4,9 +4,8 @@
 ' DirBrowser finds it before the imported System.Windows.Forms.Design one.
 Public Class FolderNameEditor
 
-    ' Each value is that of the Environment.SpecialFolder of the same name.
     Protected Enum FolderBrowserFolder
-        MyDocuments = 5
+        MyDocuments = Environment.SpecialFolder.MyDocuments
     End Enum
 
     Protected Class FolderBrowser
