@@ -115,7 +115,7 @@ Public Class ProcessTests
     <Fact>
     Public Sub DetailsListsShowTheLastRun()
         MakePicture(Path.Combine(Pics, "small.jpg"), 150, 100)
-        Dim processedList, notProcessedList As String()
+        Dim processedList As String() = Nothing, notProcessedList As String() = Nothing
 
         Using frm As Form1 = ShowForm1()
             ProcessFolder(frm)
