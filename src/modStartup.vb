@@ -67,11 +67,11 @@ Module modStartup
             ' arrives whole, though runs of spaces become one.
             If UBound(cmdArgs) > 0 Then
                 For i = 0 To UBound(cmdArgs)
-                    s = s & cmdArgs(i).ToString
+                    s = s & cmdArgs(i)
                     If i < UBound(cmdArgs) Then s = s & " "
                 Next
             ElseIf UBound(cmdArgs) = 0 Then
-                s = cmdArgs(0).ToString
+                s = cmdArgs(0)
             End If
 
             frm.sFileToProcess = s
