@@ -404,7 +404,7 @@ Partial Public Class Form1
         Dim myEncoder As Encoder
         Dim eparams As EncoderParameters
         Dim myImageCodecInfo As ImageCodecInfo
-        Dim myOriginalImage As Image
+        Dim myOriginalImage As Image = Nothing
 
         Try
 
